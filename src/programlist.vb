@@ -72,9 +72,8 @@ Public Class programlist
 
         If uninstallstr.Contains(".exe") Then uninstallstr = uninstallstr.Substring(1, _
         uninstallstr.IndexOf(".exe") + 3)
-        ' MSI uninstalls run with the full original text so their arguments are kept. Contains is
-        ' case-sensitive here.
-        If uninstallstr.Contains("siExec.exe") Then
+        ' MSI uninstalls run with the full original text so their arguments are kept.
+        If LCase(uninstallstr).Contains("siexec.exe") Then
             Microsoft.VisualBasic.Shell(ListView1.Items(Index).SubItems(1).Text, vbNormalFocus)
         Else
             Dim p As System.Diagnostics.Process = _

@@ -1,3 +1,5 @@
+Imports System.IO
+Imports System.Threading
 Imports Microsoft.Win32
 
 ' Each test writes its own entries under the Uninstall key of the registry that MONO_REGISTRY_PATH
@@ -54,5 +56,62 @@ Public Class ProgramListTests
         Assert.Equal({"Editor", """/opt/editor/uninst.exe"" /S", "Editor Soft", "51200", "2.4.1"},
                      details.Items(editor.Index).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
         Assert.Equal("MsiExec.exe /X{1}", details.Items(RowOf(programs, "Tool").Index).SubItems(1).Text)
+    End Sub
+
+    <Fact>
+    Public Sub SelectingARowShowsItsPublisherSizeAndVersion()
+        AddEntry("editor", "DisplayName", "Editor", "Publisher", "Editor Soft", "EstimatedSize", 51200,
+                 "DisplayVersion", "2.4.1", "UninstallString", "/opt/editor/uninst.exe")
+        AddEntry("tool", "DisplayName", "Tool", "Publisher", "Tool Makers", "UninstallString", "MsiExec.exe /X{1}")
+        Dim page = ShowPage()
+        Dim programs As ListView = page.Controls("ListView2")
+
+        For Each expected In {({"Editor", "Publisher :  Editor Soft", "Size :  50 MB", "Installed Version :  2.4.1"}),
+                              ({"Tool", "Publisher :  Tool Makers", "Size :  Not defined", "Installed Version :  "})}
+            Dim row = RowOf(programs, expected(0))
+            row.Focused = True
+            row.Selected = True
+            Assert.Equal(expected.Skip(1), {"Label1", "Label2", "Label3"}.Select(Function(name) page.Controls(name).Text))
+            row.Selected = False
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub UninstallRunsTheFocusedRowsUninstaller()
+        Dim folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(folder)
+        Dim calls = Path.Combine(folder, "calls")
+        For Each name In {"uninst.exe", "MsiExec.exe", "msiexec.exe"}
+            File.WriteAllText(Path.Combine(folder, name), "#!/bin/sh" & vbLf & "echo ""${0##*/} $*"" >> """ & calls & """" & vbLf)
+        Next
+        Process.Start("chmod", "+x " & folder & "/uninst.exe " & folder & "/MsiExec.exe " & folder & "/msiexec.exe").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
+        AddEntry("editor", "DisplayName", "Editor", "UninstallString", """" & folder & "/uninst.exe"" /S")
+        AddEntry("tool", "DisplayName", "Tool", "UninstallString", "MsiExec.exe /X{1}")
+        AddEntry("lowertool", "DisplayName", "Lower Tool", "UninstallString", "msiexec.exe /x{2}")
+        Dim page = ShowPage()
+        Dim programs As ListView = page.Controls("ListView2")
+        Dim uninstall As Button = page.Controls("GunaTileButton1")
+
+        uninstall.PerformClick()
+        Assert.False(File.Exists(calls))
+
+        RowOf(programs, "Editor").Focused = True
+        uninstall.PerformClick()
+        ' The exe is run alone and waited for.
+        Assert.Equal({"uninst.exe "}, File.ReadAllLines(calls))
+
+        Dim expected As New List(Of String) From {"uninst.exe "}
+        For Each row In {({"Tool", "MsiExec.exe /X{1}"}), ({"Lower Tool", "msiexec.exe /x{2}"})}
+            RowOf(programs, row(0)).Focused = True
+            uninstall.PerformClick()
+            expected.Add(row(1))
+            ' Shell does not wait, so the record may come a little later.
+            Dim deadline = Date.Now.AddSeconds(10)
+            While Date.Now < deadline AndAlso (Not File.Exists(calls) OrElse File.ReadAllLines(calls).Length < expected.Count)
+                Thread.Sleep(50)
+            End While
+            Assert.Equal(expected, File.ReadAllLines(calls))
+        Next
     End Sub
 End Class
