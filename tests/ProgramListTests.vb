@@ -108,7 +108,7 @@ Public Class ProgramListTests
             expected.Add(row(1))
             ' Shell does not wait, so the record may come a little later.
             Dim deadline = Date.Now.AddSeconds(10)
-            While Date.Now < deadline AndAlso (Not File.Exists(calls) OrElse File.ReadAllLines(calls).Length < expected.Count)
+            While Date.Now < deadline AndAlso File.ReadAllLines(calls).Length < expected.Count
                 Thread.Sleep(50)
             End While
             Assert.Equal(expected, File.ReadAllLines(calls))
