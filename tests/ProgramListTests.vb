@@ -83,8 +83,8 @@ Public Class ProgramListTests
         Dim calls = Path.Combine(folder, "calls")
         For Each name In {"uninst.exe", "MsiExec.exe", "msiexec.exe"}
             File.WriteAllText(Path.Combine(folder, name), "#!/bin/sh" & vbLf & "echo ""${0##*/} $*"" >> """ & calls & """" & vbLf)
+            Process.Start("chmod", "+x " & Path.Combine(folder, name)).WaitForExit()
         Next
-        Process.Start("chmod", "+x " & folder & "/uninst.exe " & folder & "/MsiExec.exe " & folder & "/msiexec.exe").WaitForExit()
         Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
         AddEntry("editor", "DisplayName", "Editor", "UninstallString", """" & folder & "/uninst.exe"" /S")
         AddEntry("tool", "DisplayName", "Tool", "UninstallString", "MsiExec.exe /X{1}")
