@@ -70,8 +70,8 @@ Public Class programlist
         Dim Index As Integer = ListView2.FocusedItem.Index
         Dim uninstallstr As String = ListView1.Items(Index).SubItems(1).Text
 
-        If uninstallstr.Contains(".exe") Then uninstallstr = uninstallstr.Substring(1, _
-        uninstallstr.IndexOf(".exe") + 3)
+        If LCase(uninstallstr).Contains(".exe") Then uninstallstr = uninstallstr.Substring(0, _
+        LCase(uninstallstr).IndexOf(".exe") + 4).TrimStart(""""c)
         ' MSI uninstalls run with the full original text so their arguments are kept.
         If LCase(uninstallstr).Contains("siexec.exe") Then
             Microsoft.VisualBasic.Shell(ListView1.Items(Index).SubItems(1).Text, vbNormalFocus)
@@ -79,7 +79,8 @@ Public Class programlist
             Dim p As System.Diagnostics.Process = _
                    New System.Diagnostics.Process() With {.StartInfo = _
               New System.Diagnostics.ProcessStartInfo() With {.UseShellExecute = _
-               False, .FileName = uninstallstr}}
+               False, .FileName = uninstallstr, .Arguments = ListView1.Items(Index).SubItems(1).Text.Substring( _
+               ListView1.Items(Index).SubItems(1).Text.IndexOf(uninstallstr) + uninstallstr.Length).TrimStart(""""c)}}
             p.Start()
             ' This blocks the UI thread until the uninstaller exits.
             p.WaitForExit()

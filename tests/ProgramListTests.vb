@@ -81,12 +81,13 @@ Public Class ProgramListTests
         Dim folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
         Dim calls = Path.Combine(folder, "calls")
-        For Each name In {"uninst.exe", "MsiExec.exe", "msiexec.exe"}
+        For Each name In {"uninst.exe", "UNINST.EXE", "MsiExec.exe", "msiexec.exe"}
             File.WriteAllText(Path.Combine(folder, name), "#!/bin/sh" & vbLf & "echo ""${0##*/} $*"" >> """ & calls & """" & vbLf)
             Process.Start("chmod", "+x " & Path.Combine(folder, name)).WaitForExit()
         Next
         Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
         AddEntry("editor", "DisplayName", "Editor", "UninstallString", """" & folder & "/uninst.exe"" /S")
+        AddEntry("upper", "DisplayName", "Upper", "UninstallString", folder & "/UNINST.EXE /quiet")
         AddEntry("tool", "DisplayName", "Tool", "UninstallString", "MsiExec.exe /X{1}")
         AddEntry("lowertool", "DisplayName", "Lower Tool", "UninstallString", "msiexec.exe /x{2}")
         Dim page = ShowPage()
@@ -96,12 +97,14 @@ Public Class ProgramListTests
         uninstall.PerformClick()
         Assert.False(File.Exists(calls))
 
-        RowOf(programs, "Editor").Focused = True
-        uninstall.PerformClick()
-        ' The exe is run alone and waited for.
-        Assert.Equal({"uninst.exe "}, File.ReadAllLines(calls))
-
-        Dim expected As New List(Of String) From {"uninst.exe "}
+        Dim expected As New List(Of String)
+        ' An exe, quoted or not and in any case, is run with its arguments and waited for.
+        For Each row In {({"Editor", "uninst.exe /S"}), ({"Upper", "UNINST.EXE /quiet"})}
+            RowOf(programs, row(0)).Focused = True
+            uninstall.PerformClick()
+            expected.Add(row(1))
+            Assert.Equal(expected, File.ReadAllLines(calls))
+        Next
         For Each row In {({"Tool", "MsiExec.exe /X{1}"}), ({"Lower Tool", "msiexec.exe /x{2}"})}
             RowOf(programs, row(0)).Focused = True
             uninstall.PerformClick()
