@@ -18,10 +18,9 @@ Public Class programlist
         Dim UninstallString As String = ""
         Dim iArrCount As Integer = 0
 
-        Dim sUninstallPath As String = "Software\Microsoft\Windows\CurrentVersion\Uninstall"
         For Each sChildName As String In K.GetSubKeyNames
 
-            Childk = Registry.LocalMachine.OpenSubKey(sUninstallPath).OpenSubKey(sChildName)
+            Childk = K.OpenSubKey(sChildName)
             If Not Childk Is Nothing Then
                 ProName = Childk.GetValue("DisplayName", "").ToString()
                 InsLocation = Childk.GetValue("InstallLocation", "").ToString()
@@ -56,10 +55,12 @@ Public Class programlist
                 End If
 
             End If
+            If Not Childk Is Nothing Then Childk.Close()
             ' This counts every subkey, not only listed rows, so strUninstallStrings positions
             ' follow registry order, not list positions.
             iArrCount += 1
         Next
+        K.Close()
         NewUninstallStrArr = (From str In strUninstallStrings
                     Where Not New String() {"No Uninstall String"}.Contains(str)).ToArray
     End Sub
