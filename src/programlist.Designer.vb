@@ -25,7 +25,7 @@ Partial Class programlist
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(programlist))
         Me.GunaTileButton1 = New Guna.UI.WinForms.GunaTileButton()
         Me.ListView1 = New System.Windows.Forms.ListView()
-        Me.UninstallString = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.NameColumn = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader2 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
         Me.ColumnHeader3 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
@@ -66,7 +66,7 @@ Partial Class programlist
         '
         'ListView1
         '
-        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.UninstallString, Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4, Me.ColumnHeader5})
+        Me.ListView1.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.NameColumn, Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4, Me.ColumnHeader5})
         Me.ListView1.HideSelection = False
         Me.ListView1.Location = New System.Drawing.Point(99, 139)
         Me.ListView1.Name = "ListView1"
@@ -75,10 +75,10 @@ Partial Class programlist
         Me.ListView1.UseCompatibleStateImageBehavior = False
         Me.ListView1.View = System.Windows.Forms.View.Details
         '
-        'UninstallString
+        'NameColumn
         '
-        Me.UninstallString.Text = "nam"
-        Me.UninstallString.Width = 100
+        Me.NameColumn.Text = "nam"
+        Me.NameColumn.Width = 100
         '
         'ColumnHeader1
         '
@@ -175,7 +175,7 @@ Partial Class programlist
     End Sub
     Friend WithEvents GunaTileButton1 As Guna.UI.WinForms.GunaTileButton
     Friend WithEvents ListView1 As System.Windows.Forms.ListView
-    Friend WithEvents UninstallString As System.Windows.Forms.ColumnHeader
+    Friend WithEvents NameColumn As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
     Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
