@@ -99,21 +99,21 @@ Public Class programlist
         Label3.Text = "Installed Version : "
         Dim Index As Integer = ListView2.FocusedItem.Index
         Dim Publisher As String = ListView1.Items(Index).SubItems(2).Text
-        Dim Size As String = ListView1.Items(Index).SubItems(3).Text.ToString
+        Dim Size As String = ListView1.Items(Index).SubItems(3).Text
         Dim DisplayVersion As String = ListView1.Items(Index).SubItems(4).Text
         ' An empty size skips the numeric conversion.
         If String.IsNullOrWhiteSpace(Size) Then
             Label1.Text += " " + Publisher
-            Label2.Text += " " + Size.ToString + "Not defined"
+            Label2.Text += " " + Size + "Not defined"
             Label3.Text += " " + DisplayVersion
             Exit Sub
         End If
         Try
-            Dim doublevalue As Double = Convert.ToDecimal(Size).ToString()
+            Dim doublevalue As Double = Convert.ToDecimal(Size)
             ' EstimatedSize is treated as kilobytes: 51200 / 1024 gives 50 MB.
             Size = Convert.ToString(Math.Round(doublevalue / 1024, 2))
             Label1.Text += " " + Publisher
-            Label2.Text += " " + Size.ToString + " MB"
+            Label2.Text += " " + Size + " MB"
             Label3.Text += " " + DisplayVersion
         Catch x As Exception
             MsgBox(x.ToString)
